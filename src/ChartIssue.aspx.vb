@@ -114,6 +114,16 @@ Partial Class OP_ChartIssue
             Return result
         End If
     End Function
+    <WebMethod()> _
+    Public Shared Function GetOutlets(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
+        Dim OPChartIssueBLL As MRDChartIssueBLL = New MRDChartIssueBLL()
+        Dim result As New Dictionary(Of String, String)
+        Dim dtOutlets As DataTable = OPChartIssueBLL.GetOutlets(paramData("hocode"))
+        For Each row As DataRow In dtOutlets.Rows
+            result.Add(row("OU_CODE").ToString(), row("OUC_DESC").ToString())
+        Next
+        Return result
+    End Function
     Private Sub LoadChart(ByVal rrslno As String)
         Dim OpChart As DataTable = New DataTable()
         Dim genfun As GenFunction = New GenFunction()

@@ -10,7 +10,6 @@ Namespace ASP
         Inherits Global.OP_ChartIssue
 
         Private Shared __initialized As Boolean
-        Private Shared __stringResource As Object
         Private Shared __fileDependencies As Object
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -18,7 +17,6 @@ Namespace ASP
             MyBase.New()
             Me.AppRelativeVirtualPath = "~/MRD/ChartIssue.aspx"
             If Not __initialized Then
-                __stringResource = Me.ReadStringResource()
                 Dim dependencies(1) As String
                 dependencies(0) = "~/MRD/ChartIssue.aspx"
                 dependencies(1) = "~/MRD/ChartIssue.aspx.vb"
@@ -293,7 +291,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control4(__ctrl As Control)
             Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 2038, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "<table>" & vbCrLf & "<thead><tr><th>Sl No</th><th>Patient ID</th><th>Patient Name</th><th>Age / Gender</th><th>DOB</th><th>Address</th><th></th></tr></thead>" & vbCrLf & "<tbody>"))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -871,11 +869,11 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControlhidOpnKey())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
             parser.AddParsedSubObject(Me.__BuildControlhidMode())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2038, 1721, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "<h3>Chart Issue</h3>" & vbCrLf & "<table>" & vbCrLf & "<tr>" & vbCrLf & "<td colspan=""5"">"))
             parser.AddParsedSubObject(Me.__BuildControlselsingle())
             parser.AddParsedSubObject(New LiteralControl("<label for=""selsingle"" style=""cursor: pointer;"">Single</label>" & vbCrLf & "                                                            "))
             parser.AddParsedSubObject(Me.__BuildControlselmultiple())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3759, 486, True))
+            parser.AddParsedSubObject(New LiteralControl("<label for=""selmultiple"" style=""cursor: pointer;"">Multiple</label>" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtPatientID"">Patient ID</label>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtPatientID())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td align=""left"" style=""width:20%;"">" & vbCrLf & "                                                         "))
             parser.AddParsedSubObject(Me.__BuildControlbtnAdd())
@@ -883,7 +881,7 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControldivimgSearch())
             parser.AddParsedSubObject(New LiteralControl("                             " & vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td >" & vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControlrrcanc())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4245, 281, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "</table>" & vbCrLf & "<div>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControlchtdate())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        " & vbCrLf & "                                                        &nbsp;"))
             parser.AddParsedSubObject(Me.__BuildControlchtTime())
@@ -907,45 +905,45 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControlhdndob())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControlhdnselection())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4526, 386, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</div>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControlDivPatinfo())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
             parser.AddParsedSubObject(Me.__BuildControlPatientsDetails())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4912, 649, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "<div id=""divPatientFields"">" & vbCrLf & "<table>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtname"">Name</label></td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtsalut())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControltxtname())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5561, 459, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td>Age</td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtyear())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        Years" & vbCrLf & "                                                    "))
             parser.AddParsedSubObject(Me.__BuildControltxtmonth())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        months" & vbCrLf & "                                                    "))
             parser.AddParsedSubObject(Me.__BuildControltxtdays())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6020, 525, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "days" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td>Address</td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtadd1())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControltxtadd2())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6545, 384, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "<br />" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtadd3())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControltxtadd4())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6929, 464, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtphone"">Phone</label></td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtphone())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        <span class=""ValueText"" style=""text-align: right;"">PinCode</span>" & vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControltxtpincode())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7393, 688, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "</table>" & vbCrLf & "</div>" & vbCrLf & "<table>" & vbCrLf & "<tr>" & vbCrLf & "<td style=""width:20%;"">" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControllblOutletTitle())
             parser.AddParsedSubObject(New LiteralControl("     " & vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width:40%;"">" & vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControltxtoutlet())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
             parser.AddParsedSubObject(Me.__BuildControlhdnoucode())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8081, 491, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtrequest"">Requested By</label></td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtrequest())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8572, 547, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtDescription"">Description</label></td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtDescription())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(9119, 494, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "<tr>" & vbCrLf & "<td><label for=""txtatken"">Taken By</label></td>" & vbCrLf & "<td>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControltxtatken())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(9613, 721, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</td>" & vbCrLf & "</tr>" & vbCrLf & "</table>" & vbCrLf & "<div>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControlhdnChanged())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
             parser.AddParsedSubObject(Me.__BuildControlBtnNew())
@@ -953,7 +951,7 @@ Namespace ASP
             parser.AddParsedSubObject(Me.__BuildControlbtSave())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
             parser.AddParsedSubObject(Me.__BuildControlbtDelete())
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(10334, 436, True))
+            parser.AddParsedSubObject(New LiteralControl("" & vbCrLf & "</div>" & vbCrLf & "<div>" & vbCrLf & ""))
             parser.AddParsedSubObject(Me.__BuildControlbtnadvsav())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "                <div id=""divconfirmation"" title=""Confirmation"" style=""width: 20%; text-align: center; padding-top: 3%; padding-bottom: 2%; font-size: 12px; font-weight: bold; display: none;"">" & vbCrLf & "                </div>" & vbCrLf & "            "))
         End Sub
@@ -1020,19 +1018,81 @@ Namespace ASP
         End Sub
 
         Private Sub __Render__control1(__w As HtmlTextWriter, parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 10770, 2707, True)
+            __w.Write("<!DOCTYPE html>
+<html>
+<head>
+<title>Chart Issue</title>
+<script src=""../Scripts/jquery.min.js""></script>
+<script>
+")
             DateTime.Now.ToString("dd/MM/yyyy, System.Globalization.CultureInfo.InvariantCulture")
-            Me.WriteUTF8ResourceString(__w, 13477, 24446, True)
+            __w.Write("// The page's messages, shown in #divMessage once the page is there.
+function ShowError(kind, message) {
+    $(function () { $('#divMessage').text(kind + ': ' + message).show(); });
+}
+function callPage(method, data, done) {
+    $.ajax({ type: 'POST', url: 'ChartIssue.aspx/' + method, data: JSON.stringify({ paramData: data }),
+        contentType: 'application/json; charset=utf-8', dataType: 'json', success: function (r) { done(r.d); } });
+}
+// Enter in Patient ID, or the keydown the page triggers on arrival from a patient search.
+$(document).on('keydown', '#txtPatientID', function (e) {
+    if (e.which !== undefined && e.which !== 13) { return; }
+    e.preventDefault();
+    if ($('#selmultiple').is(':checked')) { $('#btnAdd').click(); return; }
+    $('#divPatientFields input').val('');
+    $('#DivPatinfo').html('');
+    callPage('GetPatient', { ptno: $('#txtPatientID').val(), hocode: '")
             __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 37923, 7492, True)
+            __w.Write("' }, function (p) {
+        if (p.ptno == '0') { ShowError('Warning', 'Patient id is invalid'); return; }
+        if (p.Chartin == '1') { ShowError('Warning', 'Record is not available in chart room'); return; }
+        $('#txtPatientID').val(p.ptno);
+        $('#txtsalut').val(p.salu); $('#txtname').val(p.name);
+        $('#txtyear').val(p.year); $('#txtmonth').val(p.month); $('#txtdays').val(p.day);
+        $('#txtadd1').val(p.address1); $('#txtadd2').val(p.address2); $('#txtadd3').val(p.address3); $('#txtadd4').val(p.address4);
+        $('#txtphone').val(p.mobile); $('#txtpincode').val(p.pincode);
+        callPage('PatientDetails', { ptno: p.ptno, hocode: '")
             __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 45415, 7247, True)
+            __w.Write("' }, function (html) {
+            if (html != 'E') { $('#DivPatinfo').html(html); }
+        });
+    });
+});
+$(document).on('click', '#selsingle', function () {
+    $('#DivPatinfo, #divPatientFields').show(); $('#PatientsDetails, #btnAdd').hide();
+});
+$(document).on('click', '#selmultiple', function () {
+    $('#DivPatinfo, #divPatientFields').hide(); $('#PatientsDetails, #btnAdd').show();
+});
+$(document).on('click', '#btSave', function (e) {
+    e.preventDefault();
+    $('#btnadvsav').click();
+});
+$(document).on('click', '#btDelete', function (e) {
+    e.preventDefault();
+    if (confirm('Cancel this chart issue?')) { $('#hdnedit').val('D'); $('#btnadvsav').click(); }
+});
+// The hospital's outlets (or departments), offered on txtoutlet; a name that matches sets hdnoucode.
+var outlets = {};
+$(function () {
+    callPage('GetOutlets', { hocode: '")
             __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 52662, 3168, True)
-            __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 55830, 3111, True)
-            __w.Write(Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 58941, 1761, True)
+            __w.Write("' }, function (list) {
+        outlets = list;
+        $.each(list, function (code, name) { $('#outletList').append($('<option>').val(name)); });
+    });
+});
+$(document).on('focus', '#txtoutlet', function () { $(this).attr('list', 'outletList'); });
+$(document).on('input change', '#txtoutlet', function () {
+    var text = $(this).val(), code = '';
+    $.each(outlets, function (c, name) { if (name == text) { code = c; } });
+    $('#hdnoucode').val(code);
+});
+</script>
+</head>
+<body>
+<datalist id=""outletList""></datalist>
+")
             parameterContainer.Controls(0).RenderControl(__w)
             __w.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf & vbCrLf & vbCrLf)
         End Sub
@@ -1040,7 +1100,6 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Protected Overrides Sub FrameworkInitialize()
             MyBase.FrameworkInitialize()
-            Me.SetStringResourcePointer(__stringResource, 0)
             Me.__BuildControlTree(Me)
             Me.AddWrappedFileDependencies(__fileDependencies)
             Me.Request.ValidateInput()

@@ -31,6 +31,11 @@ Namespace Cylaza.Mediware.CAS.Core
                                "LEFT JOIN salutation s ON s.sa_code = p.sa_code WHERE c.rr_slno = CAST(@p0 AS integer)", rrslno)
         End Function
 
+        ' The outlets (or departments) of that hospital.
+        Public Function GetOutlets(ByVal hocode As String) As DataTable
+            Return Db.GetTable("SELECT ou_code, ouc_desc FROM outlet WHERE ho_code = @p0 ORDER BY ouc_desc", hocode)
+        End Function
+
         ' mode "S" inserts the issue; "E" updates it and "D" marks it cancelled, each with its audit row.
         ' True when the issue was written.
         Public Function SaveChartIssue(ByVal chartIssue As MRDChartIssueDto, ByVal applog As ApplogDto, ByVal mode As String) As Boolean
