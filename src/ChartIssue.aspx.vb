@@ -30,7 +30,7 @@ Partial Class OP_ChartIssue
                 If Request("from") = "Patientsearch" And Request("ptno") <> "" Then
                     txtPatientID.Text = Request("ptno")
                     btDelete.Enabled = True
-                    RunScript("$('#txtPatientID').keydown();")
+                    RunScript("$('#txtPatientID').keydown();", True)
                 End If
                 If Request("rrslno") <> "" Then
                     LoadChart(Request("rrslno").ToString)
