@@ -1,6 +1,8 @@
 Imports Xunit
 Imports System.Collections.Generic
 Imports System.Globalization
+Imports System.Net
+Imports System.Net.Http
 
 ' J1 and J13: the page opens after sign-in, and the outlets it offers.
 <Collection("site")>
@@ -21,6 +23,16 @@ Public Class PageViewTests
         Finally
             TestDb.Scalar("UPDATE mrd_settings SET direct_chart_issue_only = false")
         End Try
+    End Sub
+
+    ' scripts/test.sh serves the site from a folder that only its owner can read, as a private checkout is.
+    <Fact>
+    Public Sub PageScriptAndImageAreServedFromAPrivateFolder()
+        For Each pair As String() In {New String() {"/Scripts/jquery.min.js", "application/javascript"}, New String() {"/Img/clear.png", "image/png"}}
+            Dim response As HttpResponseMessage = New HttpClient().GetAsync(SiteClient.BaseUrl & pair(0)).Result
+            Assert.Equal(HttpStatusCode.OK, response.StatusCode)
+            Assert.Equal(pair(1), response.Content.Headers.ContentType.MediaType)
+        Next
     End Sub
 
     <Fact>
