@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Builds and runs the tests: starts PostgreSQL when it is down, makes a fresh database "chartissue_test"
 # (schema and sample data), serves a copy of the site against it on 127.0.0.1:8081, runs the xunit tests
-# (under Mono), then stops what it started. The copy is readable by its owner only, as a private checkout is.
+# (under Mono), then stops what it started. The run folder, and the copy in it, are readable by their owner
+# only, as a private checkout is.
 source "$(dirname "$0")/common.sh"
 pg=$(start_postgres)
 admin_psql -c "DROP DATABASE IF EXISTS chartissue_test"
@@ -9,7 +10,7 @@ create_database chartissue_test
 build
 rm -rf "$RUN/test-site"
 cp -r "$ROOT/web" "$RUN/test-site"
-chmod 700 "$RUN/test-site"
+chmod 700 "$RUN"
 sed -i 's/Database=chartissue;/Database=chartissue_test;/' "$RUN/test-site/Web.config"
 stop_site 8081
 start_site 8081 9001 "$RUN/test-site"

@@ -77,14 +77,16 @@ Public Class PostBackTests
         Assert.Equal({second}, Listed())
     End Sub
 
+    ' Thirty patients: the postbacks of such a list are larger than nginx keeps in memory by default (8-16 KB).
     <Fact>
     Public Sub IssueChartsToTheList()
-        Dim first As String = NewPatient(), second As String = NewPatient()
-        AddToList(first, second)
+        Dim ptnos As String() = Enumerable.Range(0, 30).Select(Function(i) NewPatient()).ToArray()
+        AddToList(ptnos)
+        Assert.Equal(ptnos, Listed())
         Dim save As Dictionary(Of String, String) = Issue("")
         save("optPending") = "selmultiple"
         Assert.Contains("ShowError('Info','Data saved successfully')", site.PostBack("btnadvsav", save))
-        Assert.Equal(2L, CLng(TestDb.Scalar("SELECT count(*) FROM chart_issue WHERE pt_no IN (@p0, @p1) AND ou_code = 'CAS'", first, second)))
+        Assert.Equal(30L, CLng(TestDb.Scalar("SELECT count(*) FROM chart_issue WHERE pt_no = ANY(@p0) AND ou_code = 'CAS'", CObj(ptnos))))
     End Sub
 
     <Fact>
