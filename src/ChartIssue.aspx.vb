@@ -440,7 +440,7 @@ Partial Class OP_ChartIssue
             stremailBody += "<tr>"
             stremailBody += "<td width='10%'>Patient Name</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_PTNAME"))) Then
-                stremailBody += "<td width='37%'><strong>" + StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase) + "</strong></td>"
+                stremailBody += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
             Else
                 stremailBody += "<td width='37%'><strong></strong></td>"
             End If
@@ -472,7 +472,7 @@ Partial Class OP_ChartIssue
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD3")
             End If
             If (strAddress <> "") Then
-                stremailBody += " <td colspan='3'><strong>" + strAddress + "</strong></td>"
+                stremailBody += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
             Else
                 stremailBody += " <td><strong></strong></td>"
             End If
@@ -556,7 +556,7 @@ Partial Class OP_ChartIssue
             stremailBody += "<tr>"
             stremailBody += "<td width='10%'>Patient Name</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_PTNAME"))) Then
-                stremailBody += "<td width='37%'><strong>" + StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase) + "</strong></td>"
+                stremailBody += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
             Else
                 stremailBody += "<td width='37%'><strong></strong></td>"
             End If
@@ -588,7 +588,7 @@ Partial Class OP_ChartIssue
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD3")
             End If
             If (strAddress <> "") Then
-                stremailBody += " <td colspan='3'><strong>" + strAddress + "</strong></td>"
+                stremailBody += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
             Else
                 stremailBody += " <td><strong></strong></td>"
             End If

@@ -63,9 +63,12 @@ Public Class PostBackTests
     <Fact>
     Public Sub AddPatientsToTheList()
         Dim first As String = NewPatient(), second As String = NewPatient()
+        TestDb.Scalar("UPDATE patient SET ptc_ptname = 'ANIL <KUMAR>', ptc_loadd1 = 'Flat 3 <Rear>' WHERE pt_no = @p0", second)
         AddToList(first, second)
         Assert.Equal({first, second}, Listed())
         Assert.Contains("46Y 9M 1D / Male", site.Html)
+        Assert.Contains("ANIL &lt;KUMAR&gt;", site.Html)
+        Assert.Contains("Flat 3 &lt;Rear&gt;, Near Bus Stand, Kochi", site.Html)
     End Sub
 
     <Fact>
@@ -117,6 +120,10 @@ Public Class PostBackTests
         Assert.DoesNotContain(">Cancelled<", site.Html)
         TestDb.Scalar("UPDATE chart_issue SET rrc_cancel = 'C' WHERE rr_slno = @p0", rrslno)
         Assert.Contains(">Cancelled</span>", site.Get("/MRD/ChartIssue.aspx?rrslno=" & rrslno))
+        TestDb.Scalar("UPDATE patient SET ptc_ptname = 'ANIL <KUMAR>', ptc_loadd1 = 'Flat 3 <Rear>' WHERE pt_no = @p0", ptno)
+        site.Get("/MRD/ChartIssue.aspx?rrslno=" & rrslno)
+        Assert.Contains("<strong>Anil &lt;Kumar&gt;</strong>", site.Html)
+        Assert.Contains("<strong>Flat 3 &lt;Rear&gt;, Near Bus Stand, Kochi</strong>", site.Html)
     End Sub
 
     <Fact>

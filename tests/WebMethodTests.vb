@@ -43,6 +43,11 @@ Public Class WebMethodTests
         Assert.Contains("46Y9M1D/ Male", html)
         Assert.Contains("14/03/1980", html)
         Assert.Contains("12 Park Street, Near Bus Stand, Kochi", html)
+        Dim ptno As String = NewPatient()
+        TestDb.Scalar("UPDATE patient SET ptc_ptname = 'ANIL <KUMAR>', ptc_loadd1 = 'Flat 3 <Rear>' WHERE pt_no = @p0", ptno)
+        html = OP_ChartIssue.PatientDetails(Param(ptno, "1"))
+        Assert.Contains("<strong>Anil &lt;Kumar&gt;</strong>", html)
+        Assert.Contains("<strong>Flat 3 &lt;Rear&gt;, Near Bus Stand, Kochi</strong>", html)
     End Sub
 
     <Fact>

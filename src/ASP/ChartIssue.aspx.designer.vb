@@ -371,7 +371,7 @@ Namespace ASP
         Public Sub __DataBind__control10(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(container.DataItem("Patient_Name"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, System.Net.WebUtility.HtmlEncode(Convert.ToString(container.DataItem("Patient_Name"), CultureInfo.CurrentCulture)))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -467,7 +467,7 @@ Namespace ASP
         Public Sub __DataBind__control16(sender As Object, e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(container.DataItem("Address"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, System.Net.WebUtility.HtmlEncode(Convert.ToString(container.DataItem("Address"), CultureInfo.CurrentCulture)))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
