@@ -367,10 +367,10 @@ Partial Class OP_ChartIssue
                     OpChartIssue.RRCMHCODE = Session("HoCode").ToString()
                     BtnNew.Disabled = False
 
-                    chartIssueBll.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value)
+                    success = chartIssueBll.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value) And success
 
                 Next
-                Return True
+                Return success
             End If
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
