@@ -305,6 +305,7 @@ Partial Class OP_ChartIssue
             BtnNew_ServerClick(sender, e)
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Data cannot be " & If(hdnedit.Value = "E", "updated", If(hdnedit.Value = "D", "deleted", "saved")) & "')")
         End Try
     End Sub
     Private Sub clear()
