@@ -4,7 +4,7 @@ Imports System.Globalization
 Imports System.Net
 Imports System.Net.Http
 
-' J1 and J13: the page opens after sign-in, and the outlets it offers.
+' The page opens after sign-in, and the outlets it offers.
 <Collection("site")>
 Public Class PageViewTests
     <Fact>

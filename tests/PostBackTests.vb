@@ -1,7 +1,7 @@
 Imports Xunit
 Imports System.Collections.Generic
 
-' J4-J12: the page's postback jobs through the running site, as a browser sends them.
+' The page's postback jobs through the running site, as a browser sends them.
 <Collection("site")>
 Public Class PostBackTests
     Private ReadOnly site As SiteClient = New SiteClient()

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports System.Collections.Generic
 
-' J2 and J3: the page's web methods over the database.
+' The page's web methods over the database.
 Public Class WebMethodTests
     Private Shared Function Param(ByVal ptno As String, ByVal hocode As String) As Dictionary(Of String, String)
         Return New Dictionary(Of String, String) From {{"ptno", ptno}, {"hocode", hocode}}

@@ -1,5 +1,5 @@
 Namespace Cylaza.Mediware.CAS.Domain
-    ' One chart issue (a row of mrd_chart_issue).
+    ' One chart issue (a row of chart_issue).
     Public Class MRDChartIssueDto
         Public Property RRSLNO As Integer
         Public Property PTNO As String
