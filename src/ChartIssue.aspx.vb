@@ -54,16 +54,16 @@ Partial Class OP_ChartIssue
     End Sub
     Private Function GetFinYear() As String
         Dim FinYear As String
-        Dim ConvertYY As Integer
+        Dim firstMonth As Integer
         Dim chartDate As Date
         Dim advanceBll As OPAdvanceBLL = New OPAdvanceBLL()
         Dim OPChartIssueBLL As MRDChartIssueBLL = New MRDChartIssueBLL()
         GetFinYear = ""
         chartDate = OPChartIssueBLL.GetChartDate()
-        ConvertYY = (advanceBll.GetHON_FMONTH())
-        If ConvertYY = 1 Then
+        firstMonth = (advanceBll.GetHON_FMONTH())
+        If firstMonth = 1 Then
             GetFinYear = chartDate.Year
-        ElseIf Convert.ToInt32(chartDate.Month) >= ConvertYY Then
+        ElseIf Convert.ToInt32(chartDate.Month) >= firstMonth Then
             GetFinYear = chartDate.ToString("yy") + (Convert.ToInt64(chartDate.ToString("yy")) + 1).ToString()
         Else
             GetFinYear = (Convert.ToInt64(chartDate.ToString("yy")) - 1).ToString() + chartDate.ToString("yy")
@@ -165,16 +165,16 @@ Partial Class OP_ChartIssue
         End If
     End Sub
     Private Function UpdateChartIssue() As Boolean
-        Dim dtChartIssue As MRDChartIssueDto = New MRDChartIssueDto()
+        Dim chartIssue As MRDChartIssueDto = New MRDChartIssueDto()
         Dim auditTrail As ApplogDto = New ApplogDto()
         Dim genfun As GenFunction = New GenFunction()
 
-        dtChartIssue.RRCDESC = txtDescription.Value
-        dtChartIssue.RRSLNO = hdnrrslno.Value
-        dtChartIssue.RRCREQBY = txtrequest.Value
-        dtChartIssue.RRCCHATOUTSTATUS = "Y"
-        dtChartIssue.OUCODE = hdnoucode.Value
-        dtChartIssue.RRCTAKEN = txtatken.Value
+        chartIssue.RRCDESC = txtDescription.Value
+        chartIssue.RRSLNO = hdnrrslno.Value
+        chartIssue.RRCREQBY = txtrequest.Value
+        chartIssue.RRCCHATOUTSTATUS = "Y"
+        chartIssue.OUCODE = hdnoucode.Value
+        chartIssue.RRCTAKEN = txtatken.Value
         auditTrail.APC_MODULE = "OP"
         auditTrail.APC_DOCNO = txtPatientID.Text
         genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
@@ -187,13 +187,13 @@ Partial Class OP_ChartIssue
         auditTrail.CREATED_US_CODE = Session("UserCode").ToString
         auditTrail.apc_mhcode = Session("HoCode").ToString
         hdnedit.Value = "E"
-        UpdateChartIssue = OPChartIssueBLL.SaveChartIssue(dtChartIssue, auditTrail, hdnedit.Value)
+        UpdateChartIssue = OPChartIssueBLL.SaveChartIssue(chartIssue, auditTrail, hdnedit.Value)
     End Function
     Private Function DeleteChartIssue() As Boolean
-        Dim dtChartIssue As MRDChartIssueDto = New MRDChartIssueDto()
+        Dim chartIssue As MRDChartIssueDto = New MRDChartIssueDto()
         Dim auditTrail As ApplogDto = New ApplogDto()
         Dim genfun As GenFunction = New GenFunction()
-        dtChartIssue.RRSLNO = hdnrrslno.Value
+        chartIssue.RRSLNO = hdnrrslno.Value
         auditTrail.APC_MODULE = "OP"
         auditTrail.APC_DOCNO = txtPatientID.Text
         genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
@@ -206,7 +206,7 @@ Partial Class OP_ChartIssue
         auditTrail.CREATED_US_CODE = Session("UserCode").ToString
         auditTrail.apc_mhcode = Session("HoCode").ToString
         hdnedit.Value = "D"
-        DeleteChartIssue = OPChartIssueBLL.SaveChartIssue(dtChartIssue, auditTrail, hdnedit.Value)
+        DeleteChartIssue = OPChartIssueBLL.SaveChartIssue(chartIssue, auditTrail, hdnedit.Value)
     End Function
     Protected Sub btnadvsav_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnadvsav.ServerClick
         Try
@@ -385,30 +385,30 @@ Partial Class OP_ChartIssue
         Dim crit As New Criteria()
         Dim doctor As New DoctorDto()
         Dim DoctBLL As New DoctorBLL()
-        Dim stremailBody As String = ""
+        Dim strPatientPanel As String = ""
         Dim dtPatients As New DataTable()
         Dim _genFun As GenFunction = New GenFunction()
         Dim strage As String = ""
-        Dim OpChartin As String
+        Dim registered As String
         Dim PaNo As String = ""
-        Dim chtIns As MRDChartInBLL = New MRDChartInBLL()
+        Dim chartInBll As MRDChartInBLL = New MRDChartInBLL()
         Dim ChartinChk As String
         PaNo = PatientBLL.PatientNumberConvert(paramData("ptno"))
         dtPat = PatientBLL.GetPatientById(PaNo, "", "", "", "")
-        OpChartin = chtIns.CheckPtno(PaNo, paramData("hocode"))
-        If OpChartin.ToString() = "N" Then
+        registered = chartInBll.CheckPtno(PaNo, paramData("hocode"))
+        If registered.ToString() = "N" Then
             Return "E"
         End If
 
         If dtPat.Rows.Count > 0 Then
             'To display the patient details in a div
-            stremailBody = ""
-            stremailBody += "<div width='100%'>"
-            stremailBody += "<table width='100%' class='CommonTable  TableData' style='background-color: rgb(240, 240, 240);margin-top: 0px;'>"
-            stremailBody += "<tbody><tr>"
-            stremailBody += "<td  class='style1'>Patient ID</td>"
-            stremailBody += "<td style='font-weight:bold;'>" + dtPat.Rows(0).Item("pt_no").ToString() + "</td>"
-            stremailBody += "<td>Age / Gender</td>"
+            strPatientPanel = ""
+            strPatientPanel += "<div width='100%'>"
+            strPatientPanel += "<table width='100%' class='CommonTable  TableData' style='background-color: rgb(240, 240, 240);margin-top: 0px;'>"
+            strPatientPanel += "<tbody><tr>"
+            strPatientPanel += "<td  class='style1'>Patient ID</td>"
+            strPatientPanel += "<td style='font-weight:bold;'>" + dtPat.Rows(0).Item("pt_no").ToString() + "</td>"
+            strPatientPanel += "<td>Age / Gender</td>"
             If Val(dtPat.Rows(0).Item("ptn_YearAge").ToString()) > 0 Then
                 strage += dtPat.Rows(0).Item("ptn_YearAge").ToString + "Y"
             End If
@@ -435,28 +435,28 @@ Partial Class OP_ChartIssue
                 End If
             End If
 
-            stremailBody += "<td><strong> " & strage & "</strong></td>"
-            stremailBody += "</tr>"
+            strPatientPanel += "<td><strong> " & strage & "</strong></td>"
+            strPatientPanel += "</tr>"
 
-            stremailBody += "<tr>"
-            stremailBody += "<td width='10%'>Patient Name</td>"
+            strPatientPanel += "<tr>"
+            strPatientPanel += "<td width='10%'>Patient Name</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_PTNAME"))) Then
-                stremailBody += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
+                strPatientPanel += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
             Else
-                stremailBody += "<td width='37%'><strong></strong></td>"
+                strPatientPanel += "<td width='37%'><strong></strong></td>"
             End If
 
-            stremailBody += "<td>DOB</td>"
+            strPatientPanel += "<td>DOB</td>"
             If Not IsDBNull(dtPat.Rows(0).Item("PTD_DOB")) Then
-                stremailBody += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
+                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
             Else
-                stremailBody += " <td><strong></strong></td>"
+                strPatientPanel += " <td><strong></strong></td>"
             End If
-            stremailBody += "</tr>"
+            strPatientPanel += "</tr>"
 
-            stremailBody += " <tr>"
+            strPatientPanel += " <tr>"
             Dim strAddress As String = ""
-            stremailBody += "<td class='style1'>Address</td>"
+            strPatientPanel += "<td class='style1'>Address</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_LOADD1"))) Then
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD1")
             End If
@@ -473,15 +473,15 @@ Partial Class OP_ChartIssue
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD3")
             End If
             If (strAddress <> "") Then
-                stremailBody += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
+                strPatientPanel += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
             Else
-                stremailBody += " <td><strong></strong></td>"
+                strPatientPanel += " <td><strong></strong></td>"
             End If
-            stremailBody += "</tr>"
-            stremailBody += "</tbody></table></div>"
+            strPatientPanel += "</tr>"
+            strPatientPanel += "</tbody></table></div>"
 
 
-            ChartinChk = stremailBody.ToString()
+            ChartinChk = strPatientPanel.ToString()
             Return ChartinChk
         End If
     End Function
@@ -513,20 +513,20 @@ Partial Class OP_ChartIssue
         Dim crit As New Criteria()
         Dim doctor As New DoctorDto()
         Dim DoctBLL As New DoctorBLL()
-        Dim stremailBody As String = ""
+        Dim strPatientPanel As String = ""
         Dim dtPatients As New DataTable()
         Dim _genFun As GenFunction = New GenFunction()
         Dim strage As String = ""
         dtPat = PatientBLL.GetPatientById(Ptno, "", "", "", "")
         If dtPat.Rows.Count > 0 Then
             'To display the patient details in a div
-            stremailBody = ""
-            stremailBody += "<div width='100%'>"
-            stremailBody += "<table width='100%' class='CommonTable  TableData' style='background-color: rgb(240, 240, 240);margin-top: 0px;'>"
-            stremailBody += "<tbody><tr>"
-            stremailBody += "<td  class='style1'>Patient ID</td>"
-            stremailBody += "<td>" & Ptno & "</td>"
-            stremailBody += "<td >Age / Gender</td>"
+            strPatientPanel = ""
+            strPatientPanel += "<div width='100%'>"
+            strPatientPanel += "<table width='100%' class='CommonTable  TableData' style='background-color: rgb(240, 240, 240);margin-top: 0px;'>"
+            strPatientPanel += "<tbody><tr>"
+            strPatientPanel += "<td  class='style1'>Patient ID</td>"
+            strPatientPanel += "<td>" & Ptno & "</td>"
+            strPatientPanel += "<td >Age / Gender</td>"
             If Val(dtPat.Rows(0).Item("ptn_YearAge").ToString()) > 0 Then
                 strage += dtPat.Rows(0).Item("ptn_YearAge").ToString + "Y"
             End If
@@ -552,27 +552,27 @@ Partial Class OP_ChartIssue
                     End If
                 End If
             End If
-            stremailBody += "<td><strong> " & strage & "</strong></td>"
-            stremailBody += "</tr>"
-            stremailBody += "<tr>"
-            stremailBody += "<td width='10%'>Patient Name</td>"
+            strPatientPanel += "<td><strong> " & strage & "</strong></td>"
+            strPatientPanel += "</tr>"
+            strPatientPanel += "<tr>"
+            strPatientPanel += "<td width='10%'>Patient Name</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_PTNAME"))) Then
-                stremailBody += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
+                strPatientPanel += "<td width='37%'><strong>" + System.Net.WebUtility.HtmlEncode(StrConv(dtPat.Rows(0).Item("PTC_PTNAME").ToString(), VbStrConv.ProperCase)) + "</strong></td>"
             Else
-                stremailBody += "<td width='37%'><strong></strong></td>"
+                strPatientPanel += "<td width='37%'><strong></strong></td>"
             End If
 
-            stremailBody += "<td>DOB</td>"
+            strPatientPanel += "<td>DOB</td>"
             If Not IsDBNull(dtPat.Rows(0).Item("PTD_DOB")) Then
-                stremailBody += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
+                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
             Else
-                stremailBody += " <td><strong></strong></td>"
+                strPatientPanel += " <td><strong></strong></td>"
             End If
-            stremailBody += "</tr>"
+            strPatientPanel += "</tr>"
 
-            stremailBody += " <tr>"
+            strPatientPanel += " <tr>"
             Dim strAddress As String = ""
-            stremailBody += "<td class='style1'>Address</td>"
+            strPatientPanel += "<td class='style1'>Address</td>"
             If Not IsDBNull((dtPat.Rows(0).Item("PTC_LOADD1"))) Then
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD1")
             End If
@@ -589,14 +589,14 @@ Partial Class OP_ChartIssue
                 strAddress = strAddress & dtPat.Rows(0).Item("PTC_LOADD3")
             End If
             If (strAddress <> "") Then
-                stremailBody += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
+                strPatientPanel += " <td colspan='3'><strong>" + System.Net.WebUtility.HtmlEncode(strAddress) + "</strong></td>"
             Else
-                stremailBody += " <td><strong></strong></td>"
+                strPatientPanel += " <td><strong></strong></td>"
             End If
 
-            stremailBody += "</tr>"
-            stremailBody += "</tbody></table></div>"
-            DivPatinfo.InnerHtml = stremailBody.ToString()
+            strPatientPanel += "</tr>"
+            strPatientPanel += "</tbody></table></div>"
+            DivPatinfo.InnerHtml = strPatientPanel.ToString()
 
         End If
     End Sub
