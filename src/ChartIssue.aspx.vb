@@ -33,7 +33,7 @@ Partial Class OP_ChartIssue
                     RunScript("$('#txtPatientID').keydown();", True)
                 End If
                 If Request("rrslno") <> "" Then
-                    LoadChart(Request("rrslno").ToString)
+                    LoadChart(Request("rrslno"))
                 End If
                 selsingle.Checked = True
                 RunScript("$('#selsingle').click();", True)
@@ -53,17 +53,15 @@ Partial Class OP_ChartIssue
         End Try
     End Sub
     Private Function GetFinYear() As String
-        Dim FinYear As String
         Dim firstMonth As Integer
         Dim chartDate As Date
         Dim advanceBll As OPAdvanceBLL = New OPAdvanceBLL()
-        Dim OPChartIssueBLL As MRDChartIssueBLL = New MRDChartIssueBLL()
         GetFinYear = ""
         chartDate = OPChartIssueBLL.GetChartDate()
-        firstMonth = (advanceBll.GetHON_FMONTH())
+        firstMonth = advanceBll.GetHON_FMONTH()
         If firstMonth = 1 Then
             GetFinYear = chartDate.Year
-        ElseIf Convert.ToInt32(chartDate.Month) >= firstMonth Then
+        ElseIf chartDate.Month >= firstMonth Then
             GetFinYear = chartDate.ToString("yy") + (Convert.ToInt64(chartDate.ToString("yy")) + 1).ToString()
         Else
             GetFinYear = (Convert.ToInt64(chartDate.ToString("yy")) - 1).ToString() + chartDate.ToString("yy")
@@ -252,7 +250,6 @@ Partial Class OP_ChartIssue
 
             If hdnedit.Value = "S" Then
                 If selsingle.Checked Then
-                    Dim OPChartIssueBLL As MRDChartIssueBLL = New MRDChartIssueBLL()
                     Dim chrtIn As DataTable = New DataTable()
                     chrtIn = OPChartIssueBLL.CheckChartin(txtPatientID.Text.Trim)
                     If (chrtIn.Rows.Count > 0) Then
@@ -392,11 +389,10 @@ Partial Class OP_ChartIssue
         Dim registered As String
         Dim PaNo As String = ""
         Dim chartInBll As MRDChartInBLL = New MRDChartInBLL()
-        Dim ChartinChk As String
         PaNo = PatientBLL.PatientNumberConvert(paramData("ptno"))
         dtPat = PatientBLL.GetPatientById(PaNo, "", "", "", "")
         registered = chartInBll.CheckPtno(PaNo, paramData("hocode"))
-        If registered.ToString() = "N" Then
+        If registered = "N" Then
             Return "E"
         End If
 
@@ -448,7 +444,7 @@ Partial Class OP_ChartIssue
 
             strPatientPanel += "<td>DOB</td>"
             If Not IsDBNull(dtPat.Rows(0).Item("PTD_DOB")) Then
-                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
+                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB")), "dd/MM/yyyy") + "</strong></td>"
             Else
                 strPatientPanel += " <td><strong></strong></td>"
             End If
@@ -481,8 +477,7 @@ Partial Class OP_ChartIssue
             strPatientPanel += "</tbody></table></div>"
 
 
-            ChartinChk = strPatientPanel.ToString()
-            Return ChartinChk
+            Return strPatientPanel
         End If
     End Function
     Protected Sub BtnNew_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnNew.ServerClick
@@ -515,7 +510,6 @@ Partial Class OP_ChartIssue
         Dim DoctBLL As New DoctorBLL()
         Dim strPatientPanel As String = ""
         Dim dtPatients As New DataTable()
-        Dim _genFun As GenFunction = New GenFunction()
         Dim strage As String = ""
         dtPat = PatientBLL.GetPatientById(Ptno, "", "", "", "")
         If dtPat.Rows.Count > 0 Then
@@ -564,7 +558,7 @@ Partial Class OP_ChartIssue
 
             strPatientPanel += "<td>DOB</td>"
             If Not IsDBNull(dtPat.Rows(0).Item("PTD_DOB")) Then
-                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy") + "</strong></td>"
+                strPatientPanel += " <td><strong>" + _genFun.GetDateString(CDate(dtPat.Rows(0).Item("PTD_DOB")), "dd/MM/yyyy") + "</strong></td>"
             Else
                 strPatientPanel += " <td><strong></strong></td>"
             End If
@@ -596,7 +590,7 @@ Partial Class OP_ChartIssue
 
             strPatientPanel += "</tr>"
             strPatientPanel += "</tbody></table></div>"
-            DivPatinfo.InnerHtml = strPatientPanel.ToString()
+            DivPatinfo.InnerHtml = strPatientPanel
 
         End If
     End Sub
@@ -608,7 +602,6 @@ Partial Class OP_ChartIssue
         Dim Items As Dictionary(Of String, String) = New Dictionary(Of String, String)()
         Dim dtPatient As DataTable = New DataTable()
         Dim strDOB As String = ""
-        Dim OPChartIssueBLL As MRDChartIssueBLL = New MRDChartIssueBLL()
         Dim patientBll As New PatientBLL()
         Dim dtPat As DataTable = New DataTable()
         Dim PaNo As String = ""
@@ -683,7 +676,7 @@ Partial Class OP_ChartIssue
                 End If
             End If
             If Not IsDBNull((dtPatient.Rows(0).Item("PTD_DOB"))) Then
-                strDOB = _genFun.GetDateString(CDate(dtPatient.Rows(0).Item("PTD_DOB").ToString()), "dd/MM/yyyy")
+                strDOB = _genFun.GetDateString(CDate(dtPatient.Rows(0).Item("PTD_DOB")), "dd/MM/yyyy")
             End If
             If Not IsDBNull((dtPatient.Rows(0).Item("PTC_LOADD1"))) Then
                 strAddress = strAddress & dtPatient.Rows(0).Item("PTC_LOADD1")
@@ -768,7 +761,6 @@ Partial Class OP_ChartIssue
                 lblOutletTitle.InnerText = "Outlet"
             End If
         Catch ex As Exception
-            Dim _genFun As New GenFunction()
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error',' Failed to load outlet title.');")
         End Try
