@@ -316,7 +316,6 @@ Partial Class OP_ChartIssue
 
     End Sub
     Private Function SaveChartIssue() As Boolean
-        Dim patientBll As New PatientBLL()
         Dim auditTrail As ApplogDto = New ApplogDto()
         Dim genfun As GenFunction = New GenFunction()
         Dim chartIssueBll As MRDChartIssueBLL = New MRDChartIssueBLL()
@@ -379,11 +378,7 @@ Partial Class OP_ChartIssue
 
         Dim PatientBLL As New PatientBLL()
         Dim dtPat As New DataTable()
-        Dim crit As New Criteria()
-        Dim doctor As New DoctorDto()
-        Dim DoctBLL As New DoctorBLL()
         Dim strPatientPanel As String = ""
-        Dim dtPatients As New DataTable()
         Dim _genFun As GenFunction = New GenFunction()
         Dim strage As String = ""
         Dim registered As String
@@ -505,11 +500,7 @@ Partial Class OP_ChartIssue
 
         Dim PatientBLL As New PatientBLL()
         Dim dtPat As New DataTable()
-        Dim crit As New Criteria()
-        Dim doctor As New DoctorDto()
-        Dim DoctBLL As New DoctorBLL()
         Dim strPatientPanel As String = ""
-        Dim dtPatients As New DataTable()
         Dim strage As String = ""
         dtPat = PatientBLL.GetPatientById(Ptno, "", "", "", "")
         If dtPat.Rows.Count > 0 Then
@@ -599,7 +590,6 @@ Partial Class OP_ChartIssue
 
         Dim Age As String = ""
         Dim strAddress As String = ""
-        Dim Items As Dictionary(Of String, String) = New Dictionary(Of String, String)()
         Dim dtPatient As DataTable = New DataTable()
         Dim strDOB As String = ""
         Dim patientBll As New PatientBLL()
@@ -628,8 +618,6 @@ Partial Class OP_ChartIssue
             dt.Columns.Add("Address")
             Dim Address As String
             Dim rowAge As String
-            Dim sl As Integer = 0
-            Dim success As Boolean = True
             Dim DOB As String
             Dim ptName As String
             Dim PatientNo As String
@@ -723,8 +711,6 @@ Partial Class OP_ChartIssue
 
 
             Dim Address As String
-            Dim sl As Integer = 0
-            Dim success As Boolean = True
             Dim PatientNo As String
             Dim ptName As String
             For i = 0 To rptPatientDetails.Items.Count - 1
