@@ -108,7 +108,7 @@ Namespace ASP
             ctrl.Text = ""
             CType(ctrl, IAttributeAccessor).SetAttribute("placeholder", "PatientID")
             CType(ctrl, IAttributeAccessor).SetAttribute("Style", "width: 150px;")
-            ctrl.TabIndex = CShort(1)
+            ctrl.TabIndex = 1
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "AppSearchText Mandatory")
             Return ctrl
         End Function
@@ -843,7 +843,7 @@ Namespace ASP
             ctrl.ID = "btDelete"
             ctrl.AccessKey = "l"
             ctrl.CssClass = "NewButton"
-            ctrl.TabIndex = CShort(7)
+            ctrl.TabIndex = 7
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100px;height:30px;")
             ctrl.Text = "Delete[Alt+L]"
             ctrl.ToolTip = "Delete Chart Issue"
@@ -974,10 +974,8 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control20(__ctrl As UpdatePanelTriggerCollection)
-            Dim advSaveTrigger As AsyncPostBackTrigger = Me.__BuildControl__control21()
-            __ctrl.Add(advSaveTrigger)
-            Dim newTrigger As AsyncPostBackTrigger = Me.__BuildControl__control22()
-            __ctrl.Add(newTrigger)
+            __ctrl.Add(Me.__BuildControl__control21())
+            __ctrl.Add(Me.__BuildControl__control22())
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1025,7 +1023,6 @@ Namespace ASP
 <script src=""../Scripts/jquery.min.js""></script>
 <script>
 ")
-            DateTime.Now.ToString("dd/MM/yyyy, System.Globalization.CultureInfo.InvariantCulture")
             __w.Write("// The page's messages, shown in #divMessage once the page is there.
 function ShowError(kind, message) {
     $(function () { $('#divMessage').text(kind + ': ' + message).show(); });
