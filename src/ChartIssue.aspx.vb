@@ -7,7 +7,6 @@ Imports System.Web.UI.HtmlControls
 Imports System.Web.Services
 Imports System.Collections.Generic
 Imports System.Data
-Imports System.Data.SqlClient
 Imports System.Globalization
 
 Partial Class OP_ChartIssue
