@@ -123,7 +123,6 @@ Partial Class OP_ChartIssue
     End Function
     Private Sub LoadChart(ByVal rrslno As String)
         Dim OpChart As DataTable = New DataTable()
-        Dim genfun As GenFunction = New GenFunction()
         OpChart = OPChartIssueBLL.ChartIssueDetails(rrslno)
         If OpChart.Rows.Count > 0 Then
             BtnNew.Disabled = False
@@ -148,7 +147,7 @@ Partial Class OP_ChartIssue
             txtrequest.Value = OpChart.Rows(0)("RRC_REQBY").ToString()
             txtDescription.Value = OpChart.Rows(0)("RRC_DESC").ToString()
             txtatken.Value = OpChart.Rows(0)("RRC_TAKEN").ToString()
-            chtdate.InnerText = genfun.GetDateString(CDate(OpChart.Rows(0)("RRD_DATE")), "dd/MM/yyyy")
+            chtdate.InnerText = _genFun.GetDateString(CDate(OpChart.Rows(0)("RRD_DATE")), "dd/MM/yyyy")
             hdnrrcancel.Value = OpChart.Rows(0)("RRC_CANCEL").ToString()
             If hdnrrcancel.Value = "C" Then
                 rrcanc.InnerText = "Cancelled"
@@ -164,7 +163,6 @@ Partial Class OP_ChartIssue
     Private Function UpdateChartIssue() As Boolean
         Dim chartIssue As MRDChartIssueDto = New MRDChartIssueDto()
         Dim auditTrail As ApplogDto = New ApplogDto()
-        Dim genfun As GenFunction = New GenFunction()
 
         chartIssue.RRCDESC = txtDescription.Value
         chartIssue.RRSLNO = hdnrrslno.Value
@@ -174,7 +172,7 @@ Partial Class OP_ChartIssue
         chartIssue.RRCTAKEN = txtatken.Value
         auditTrail.APC_MODULE = "OP"
         auditTrail.APC_DOCNO = txtPatientID.Text
-        genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
+        _genFun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
         auditTrail.APC_TYPE = "RECORD REQUISITION"
         auditTrail.APC_BEFORE = "(" & hdnoucdesc.Value & ")" & hdndesc.Value & ""
         auditTrail.APC_ACTION = "M"
@@ -189,11 +187,10 @@ Partial Class OP_ChartIssue
     Private Function DeleteChartIssue() As Boolean
         Dim chartIssue As MRDChartIssueDto = New MRDChartIssueDto()
         Dim auditTrail As ApplogDto = New ApplogDto()
-        Dim genfun As GenFunction = New GenFunction()
         chartIssue.RRSLNO = hdnrrslno.Value
         auditTrail.APC_MODULE = "OP"
         auditTrail.APC_DOCNO = txtPatientID.Text
-        genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
+        _genFun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), auditTrail.APD_DOCDATE, "dd/MM/yyyy hh:mm:ss tt")
         auditTrail.APC_TYPE = "RECORD REQUISITION"
         auditTrail.APC_BEFORE = "(" & hdnoucdesc.Value & ")" & hdndesc.Value & ""
         auditTrail.APC_ACTION = "M"
@@ -316,14 +313,12 @@ Partial Class OP_ChartIssue
     End Sub
     Private Function SaveChartIssue() As Boolean
         Dim auditTrail As ApplogDto = New ApplogDto()
-        Dim genfun As GenFunction = New GenFunction()
-        Dim chartIssueBll As MRDChartIssueBLL = New MRDChartIssueBLL()
         Dim OpChartInCheck As DataTable = New DataTable()
         Try
             If selsingle.Checked = True Then
                 Dim OpChartIssue As MRDChartIssueDto = New MRDChartIssueDto()
 
-                OpChartInCheck = chartIssueBll.CheckChartin(txtPatientID.Text.Trim)
+                OpChartInCheck = OPChartIssueBLL.CheckChartin(txtPatientID.Text.Trim)
                 If (OpChartInCheck.Rows.Count > 0) Then
                     RunScript("ShowError('Warning','Record is not available in chart room')")
                     Return False
@@ -334,7 +329,7 @@ Partial Class OP_ChartIssue
                 OpChartIssue.RRCDESC = txtDescription.Value
                 OpChartIssue.RRCCANCEL = ""
                 OpChartIssue.USCODE = Session("UserCode").ToString
-                genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), OpChartIssue.RRDDATE, "dd/MM/yyyy hh:mm:ss tt")
+                _genFun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), OpChartIssue.RRDDATE, "dd/MM/yyyy hh:mm:ss tt")
                 OpChartIssue.RRCREQBY = txtrequest.Value
                 OpChartIssue.RRCCHATOUTSTATUS = "Y"
                 OpChartIssue.OUCODE = hdnoucode.Value
@@ -342,7 +337,7 @@ Partial Class OP_ChartIssue
                 OpChartIssue.RRCMHCODE = Session("HoCode").ToString()
 
                 BtnNew.Disabled = False
-                Return chartIssueBll.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value)
+                Return OPChartIssueBLL.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value)
             ElseIf selmultiple.Checked = True Then
 
                 Dim success As Boolean = True
@@ -355,7 +350,7 @@ Partial Class OP_ChartIssue
                     OpChartIssue.RRCDESC = txtDescription.Value
                     OpChartIssue.RRCCANCEL = ""
                     OpChartIssue.USCODE = Session("UserCode").ToString
-                    genfun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), OpChartIssue.RRDDATE, "dd/MM/yyyy hh:mm:ss tt")
+                    _genFun.ConvertToDate(chtdate.InnerText & " " & TimeOfDay.ToString("hh:mm:ss tt"), OpChartIssue.RRDDATE, "dd/MM/yyyy hh:mm:ss tt")
                     OpChartIssue.RRCREQBY = txtrequest.Value
                     OpChartIssue.RRCCHATOUTSTATUS = "Y"
                     OpChartIssue.OUCODE = hdnoucode.Value
@@ -363,7 +358,7 @@ Partial Class OP_ChartIssue
                     OpChartIssue.RRCMHCODE = Session("HoCode").ToString()
                     BtnNew.Disabled = False
 
-                    success = chartIssueBll.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value) And success
+                    success = OPChartIssueBLL.SaveChartIssue(OpChartIssue, auditTrail, hdnedit.Value) And success
 
                 Next
                 Return success
